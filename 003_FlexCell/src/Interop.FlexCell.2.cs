@@ -45,6 +45,8 @@ namespace FlexCell
         [DispId(0x68030003), MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
         public virtual extern string get_ListItem([In] short ListIndex);
+        public virtual extern short ListRows { get; set; }
+        public virtual extern short ListWidth { get; set; }
     }
 
     [GuidAttribute("DFDF8D21-4292-4D6A-8927-CE78D2C558A5")]
@@ -129,6 +131,24 @@ namespace FlexCell
         /// </summary>
         [DispId(0x6003009a), MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern bool SetRegisterInformation([In, MarshalAs(UnmanagedType.BStr)] string RegisteredOwner, [In, MarshalAs(UnmanagedType.BStr)] string SerialNumber);
+        public virtual extern event __Grid_RowColChangeEventHandler RowColChange;
+        public virtual extern event __Grid_MouseUpEventHandler MouseUp;
+        public virtual extern event __Grid_MouseMoveEventHandler MouseMove;
+        public virtual extern event __Grid_MouseDownEventHandler MouseDown;
+        public virtual extern event __Grid_MaskErrorEventHandler MaskError;
+        public virtual extern event __Grid_LeaveRowEventHandler LeaveRow;
+        public virtual extern event __Grid_LeaveCellEventHandler LeaveCell;
+        public virtual extern event __Grid_KeyUpEventHandler KeyUp;
+        public virtual extern event __Grid_KeyPressEventHandler KeyPress;
+        public virtual extern event __Grid_KeyDownEventHandler KeyDown;
+        public virtual extern event __Grid_GetCellTextEventHandler GetCellText;
+        public virtual extern event __Grid_EnterRowEventHandler EnterRow;
+        public virtual extern event __Grid_EditRowEventHandler EditRow;
+        public virtual extern event __Grid_DblClickEventHandler DblClick;
+        public virtual extern event __Grid_ComboClickEventHandler ComboClick;
+        public virtual extern event __Grid_ClickEventHandler Click;
+        public virtual extern event __Grid_CellChangeEventHandler CellChange;
+        public virtual extern event __Grid_ButtonClickEventHandler ButtonClick;
     }
 
     /// <summary>
@@ -201,6 +221,7 @@ namespace FlexCell
         cellUpper = 0x3,
         cellLower = 0x4,
         cellValue = 0x5,
+        cellAlphaNumeric = 0x6,
     }
 
     [Guid("C3A1245B-41C5-4B21-A344-0E858C556539")]
@@ -302,6 +323,12 @@ namespace FlexCell
         public virtual extern void DeleteByRow();
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030018)]
         public virtual extern void DeleteByCol();
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint ForeColor { get; set; }
+        [ComAliasName("stdole.OLE_COLOR")]
+        public virtual extern uint BackColor { get; set; }
+        public virtual extern AlignmentConstants Alignment { get; set; }
+        public virtual extern bool Locked { get; set; }
     }
 
     [GuidAttribute("D5E9121F-405F-485D-A73D-1A74D3D8E85C")]
@@ -403,6 +430,8 @@ namespace FlexCell
         /// </summary>
         [DispId(0x60030015), MethodImpl(MethodImplOptions.InternalCall)]
         void SetImage([In, MarshalAs(UnmanagedType.BStr)] string ImageKey);
+        string Text { get; set; }
+        stdole.StdFont Font { get; }
     }
 
     [Guid("4E44E623-551E-46CD-8634-D3CEE9CA7BEF"), TypeLibType((short) 0x10d0), ComImport]

@@ -1185,6 +1185,8 @@ namespace FlexCell
         /// </summary>
         [DispId(0x60030015), MethodImpl(MethodImplOptions.InternalCall)]
         public virtual extern void SetImage([MarshalAs(UnmanagedType.BStr), In] string ImageKey);
+        public virtual extern string Text { get; set; }
+        public virtual extern stdole.StdFont Font { get; }
 
     }
 
