@@ -140,9 +140,9 @@ namespace CSDemo
 			axGrid1.Cols = 6;
 			axGrid1.DisplayFocusRect = false;
 			axGrid1.AllowUserResizing = false;
-			axGrid1.Appearance = FlexCell.AppearanceConstants.gcFlat;
-			axGrid1.ScrollBarStyle = AppearanceConstants.gcFlat;
-			axGrid1.FixedRowColStyle = AppearanceConstants.gcFlat;
+			axGrid1.Appearance = FlexCell.AppearanceConstants.Flat;
+			axGrid1.ScrollBarStyle = AppearanceConstants.Flat;
+			axGrid1.FixedRowColStyle = AppearanceConstants.Flat;
 			axGrid1.BackColorFixed = Color.FromArgb(90, 158, 214);
 			axGrid1.BackColorFixedSel = Color.FromArgb(110, 180, 230);
 			axGrid1.BackColorBkg = Color.FromArgb(90, 158, 214);
@@ -159,19 +159,19 @@ namespace CSDemo
 			axGrid1.Cell(0,5).Text = "Button";
 			axGrid1.Cell(0,6).Text = "HyperLink";
 
-			axGrid1.Column(1).CellType = TypeConstants.gcEdit;
-			axGrid1.Column(2).CellType = TypeConstants.gcComboBox;
-			axGrid1.Column(3).CellType = TypeConstants.gcCheckBox;
-			axGrid1.Column(4).CellType = TypeConstants.gcCalendar;
-			axGrid1.Column(5).CellType = TypeConstants.gcButton;
-			axGrid1.Column(6).CellType = TypeConstants.gcHyperLink;
+			axGrid1.Column(1).CellType = TypeConstants.cellTextBox;
+			axGrid1.Column(2).CellType = TypeConstants.cellComboBox;
+			axGrid1.Column(3).CellType = TypeConstants.cellCheckBox;
+			axGrid1.Column(4).CellType = TypeConstants.cellCalendar;
+			axGrid1.Column(5).CellType = TypeConstants.cellButton;
+			axGrid1.Column(6).CellType = TypeConstants.cellHyperLink;
 
 
 			axGrid1.Column(1).FormatString = ">";
 			axGrid1.Column(4).FormatString = @"ddd mm-dd-yyyy";
 			axGrid1.Column(6).FormatString = "<";
 
-			axGrid1.Column(2).SearchMethod = SearchConstants.gcSearchFirstChar;
+			axGrid1.Column(2).SearchMethod = SearchConstants.cellLinearSearch;
 
 			// ForeColor takes an OLE color as UInt32, hence the conversion.
 			axGrid1.Range(1, 6, axGrid1.Rows, 6).ForeColor = Convert.ToUInt32(ColorTranslator.ToOle(Color.Blue));
@@ -188,6 +188,8 @@ namespace CSDemo
 			// These must match the values written by the Add Data menu.
 			axGrid1.ComboBox(2).AddItem("male");
 			axGrid1.ComboBox(2).AddItem("female");
+			// Mono raises no Resize when the form first shows, so the grid is fitted here too.
+			frmDemo1_Resize(this, EventArgs.Empty);
 		}
 
 		private void frmDemo1_Resize(object sender, System.EventArgs e)

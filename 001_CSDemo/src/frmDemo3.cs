@@ -208,7 +208,7 @@ namespace CSDemo
 			axGrid1.DisplayFocusRect = false;		
 
 			// Specify the selection mode of the grid at runtime
-			axGrid1.SelectionMode = FlexCell.SelectionModeContrants.SelectionModeFree;
+			axGrid1.SelectionMode = FlexCell.SelectionModeContrants.cellSelectionFree;
 
 			// Set grid caption
 			axGrid1.Cell(1, 1).Text = "Purchase Order";
@@ -218,7 +218,7 @@ namespace CSDemo
 			axGrid1.Cell(2, 5).Text = "Unit";
 			axGrid1.Cell(2, 6).Text = "Qty.";
 			axGrid1.Cell(2, 8).Text = "Unit Price";
-			axGrid1.Cell(2, 10).Text = "Postint";	
+			axGrid1.Cell(2, 10).Text = "Posting";	
 
 			for (short i=1; i<=30; i++)
 			{
@@ -241,18 +241,18 @@ namespace CSDemo
 			axGrid1.Column(11).Width = 70;
 
 			// Set Column 3 as ComboBox
-			axGrid1.Column(3).CellType = FlexCell.TypeConstants.ctEditComboBox;
+			axGrid1.Column(3).CellType = FlexCell.TypeConstants.cellComboBox;
 			// Nine characters is the length of every part number in the table.
 			axGrid1.Column(3).MaxLength = 9;
-			axGrid1.Column(3).SearchMethod = FlexCell.SearchConstants.ssFromStart;
+			axGrid1.Column(3).SearchMethod = FlexCell.SearchConstants.cellBinarySearch;
 
 			// Set Column 7 and 9 as Money data
-			axGrid1.Column(7).Mask = FlexCell.MaskConstants.mskMoney;
-			axGrid1.Column(9).Mask = FlexCell.MaskConstants.mskMoney;
+			axGrid1.Column(7).Mask = FlexCell.MaskConstants.cellValue;
+			axGrid1.Column(9).Mask = FlexCell.MaskConstants.cellValue;
 			axGrid1.Column(9).DecimalLength = 2;
 
 			// Set Column 11 as CheckBox
-			axGrid1.Column(11).CellType = FlexCell.TypeConstants.ctCheckBox;
+			axGrid1.Column(11).CellType = FlexCell.TypeConstants.cellCheckBox;
 	
 
 			// Merge Column header cells
@@ -263,10 +263,10 @@ namespace CSDemo
 			axGrid1.Range(2, 10, 2, 11).Merge();
 
 			// Set the Alignment of cells
-			axGrid1.Range(1, 1, 2, 11).Alignment = FlexCell.AlignmentConstants.AlignCenterCenter;
-			axGrid1.Range(3, 1, 32, 1).Alignment = FlexCell.AlignmentConstants.AlignCenterCenter;
-			axGrid1.Range(3, 5, 32, 5).Alignment = FlexCell.AlignmentConstants.AlignCenterCenter;
-			axGrid1.Range(3, 6, 32, 9).Alignment = FlexCell.AlignmentConstants.AlignRightCenter;
+			axGrid1.Range(1, 1, 2, 11).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Range(3, 1, 32, 1).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Range(3, 5, 32, 5).Alignment = FlexCell.AlignmentConstants.cellCenterCenter;
+			axGrid1.Range(3, 6, 32, 9).Alignment = FlexCell.AlignmentConstants.cellRightCenter;
 
 			// Set some cells as Read-Only
 			axGrid1.Range(1, 1, 2, 11).Locked = true;
@@ -287,6 +287,8 @@ namespace CSDemo
 			// Redraw was off during setup; turning it back on and refreshing paints the grid once.
 			axGrid1.AutoRedraw = true;
 			axGrid1.CtlRefresh();
+			// Mono raises no Resize when the form first shows, so the grid is fitted here too.
+			frmDemo3_Resize(this, EventArgs.Empty);
 		}
 
 		private void frmDemo3_Resize(object sender, System.EventArgs e)

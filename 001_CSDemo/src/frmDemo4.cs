@@ -211,15 +211,15 @@ namespace CSDemo
 			axGrid1.Cell(0, 4).Text = "Null";
 			axGrid1.Cell(0, 5).Text = "Description";
 
-			axGrid1.Column(1).CellType = FlexCell.TypeConstants.ctEditText;
-			axGrid1.Column(2).CellType = FlexCell.TypeConstants.ctEditComboBox;
-			axGrid1.Column(3).CellType = FlexCell.TypeConstants.ctEditText;
-			axGrid1.Column(4).CellType = FlexCell.TypeConstants.ctCheckBox;
-			axGrid1.Column(5).CellType = FlexCell.TypeConstants.ctEditText;
+			axGrid1.Column(1).CellType = FlexCell.TypeConstants.cellTextBox;
+			axGrid1.Column(2).CellType = FlexCell.TypeConstants.cellComboBox;
+			axGrid1.Column(3).CellType = FlexCell.TypeConstants.cellTextBox;
+			axGrid1.Column(4).CellType = FlexCell.TypeConstants.cellCheckBox;
+			axGrid1.Column(5).CellType = FlexCell.TypeConstants.cellTextBox;
 
-			axGrid1.Column(1).Mask = FlexCell.MaskConstants.mskAlphaNum;
-			axGrid1.Column(2).Mask = FlexCell.MaskConstants.mskAlphaNum;
-			axGrid1.Column(3).Mask = FlexCell.MaskConstants.mskMoney;
+			axGrid1.Column(1).Mask = FlexCell.MaskConstants.cellAlphaNumeric;
+			axGrid1.Column(2).Mask = FlexCell.MaskConstants.cellAlphaNumeric;
+			axGrid1.Column(3).Mask = FlexCell.MaskConstants.cellValue;
 			// The money mask with no decimals limits Length to digits, and with MaxLength 3 the
 			// largest value is 999.
 			axGrid1.Column(3).DecimalLength = 0;
@@ -277,6 +277,8 @@ namespace CSDemo
 			axGrid1.AddItem("LogDateTime\tdatetime\t8\t0\tModification Date", false);
 			// Pads the grid with empty rows after the nine sample rows.
 			axGrid1.Rows = 30;
+			// Mono raises no Resize when the form first shows, so the grid is fitted here too.
+			frmDemo4_Resize(this, EventArgs.Empty);
 		}
 
 		private void frmDemo4_Resize(object sender, System.EventArgs e)
