@@ -143,7 +143,7 @@ Namespace AxFlexCell
             Set(value As Integer)
                 SetCount(cells, value + 1, Function() New List(Of GridCell))
                 SetCount(heights, value + 1, Function() 20S)
-                Cols = Cols
+                Cols = Cols ' gives the new rows their cells
                 Merges.RemoveAll(Function(area) area.Bottom > value + 1)
                 curRow = Math.Min(curRow, Math.Max(value, 1))
                 Changed()
@@ -485,17 +485,16 @@ Namespace AxFlexCell
         End Sub
 
         Private Function OpenEditor() As Control
+            Dim box = PixelBounds(AreaOf(curRow, curCol))
             If columnList(curCol).CellType = FlexCell.TypeConstants.cellComboBox Then
                 Dim items = Combo(curCol)
-                Dim list As New System.Windows.Forms.ComboBox With {.MaxDropDownItems = Math.Max(1, CInt(items.ListRows))}
+                Dim list As New System.Windows.Forms.ComboBox With {.MaxDropDownItems = Math.Max(1, CInt(items.ListRows)), .DropDownWidth = Math.Max(CInt(items.ListWidth), box.Width)}
                 list.Items.AddRange(items.Items.ToArray())
                 editor = list
             Else
                 editor = New TextBox
             End If
-            editor.Bounds = PixelBounds(AreaOf(curRow, curCol))
-            Dim dropDown = TryCast(editor, System.Windows.Forms.ComboBox)
-            If dropDown IsNot Nothing Then dropDown.DropDownWidth = Math.Max(CInt(Combo(curCol).ListWidth), editor.Width)
+            editor.Bounds = box
             AddHandler editor.KeyPress, AddressOf EditorKeyPress
             Controls.Add(editor)
             editor.Focus()

@@ -104,6 +104,7 @@ Namespace AxFlexCell
         Public Property SearchMethod As FlexCell.SearchConstants Implements FlexCell._Column.SearchMethod
         Public Property MaxLength As Short Implements FlexCell._Column.MaxLength
         Public Property Mask As FlexCell.MaskConstants Implements FlexCell._Column.Mask
+        ''' <summary>Decimals the value mask allows; 0 leaves digits only.</summary>
         Public Property DecimalLength As Short = 2 Implements FlexCell._Column.DecimalLength
     End Class
 
