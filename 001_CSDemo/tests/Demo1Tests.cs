@@ -32,11 +32,14 @@ public class Demo1Tests
         using (var form = User.Show<frmDemo1>(out grid))
         {
             var addData = form.Menu.MenuItems[0].MenuItems[0];
+            grid.SelectCell(5, 1);
+            grid.Type("stale");
             for (int click = 0; click < 2; click++)
             {
                 Assert.Equal("OK.", User.Answer(() => addData.PerformClick()));
                 Assert.Equal(1999, grid.Rows);
             }
+            grid.SelectCell(2, 2);
             Assert.Equal("Row 1", grid.Text(1, 1));
             Assert.Equal("Row 1999", grid.Text(1999, 1));
             Assert.Equal("male", grid.Text(1999, 2));

@@ -141,6 +141,7 @@ Namespace AxFlexCell
                 Return cells.Count - 1
             End Get
             Set(value As Integer)
+                CloseEditor()
                 SetCount(cells, value + 1, Function() New List(Of GridCell))
                 SetCount(heights, value + 1, Function() 20S)
                 Cols = Cols ' gives the new rows their cells
