@@ -88,7 +88,6 @@ Namespace AxFlexCell
 
         ''' <summary>Back to a new grid: a few empty rows and columns, no lists, merges or formats.</summary>
         Public Function NewFile() As Boolean
-            CloseEditor()
             Dim wasOn = redraw
             redraw = False
             cells.Clear()
