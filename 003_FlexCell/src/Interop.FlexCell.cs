@@ -84,7 +84,7 @@ namespace FlexCell
                 int index;
                 // The count is taken before any removal. A count of 1 here therefore means the
                 // helper being removed was the only one, and the list is empty afterwards.
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -150,7 +150,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -208,7 +208,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -265,7 +265,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -322,7 +322,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -379,7 +379,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -436,7 +436,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -492,7 +492,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -549,7 +549,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -606,7 +606,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -663,7 +663,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -720,7 +720,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -777,7 +777,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -834,7 +834,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -891,7 +891,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -947,7 +947,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -1004,7 +1004,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];
@@ -1061,7 +1061,7 @@ namespace FlexCell
             try
             {
                 int index;
-                int cnt = m_aEventSinkHelpers.Count;
+                int cnt = (m_aEventSinkHelpers == null) ? 0 : m_aEventSinkHelpers.Count;
                 for (index = 0; index < cnt; index++)
                 {
                     __Grid_SinkHelper helper = (__Grid_SinkHelper)m_aEventSinkHelpers[index];

@@ -67,6 +67,7 @@ public class EventProviderTests
 
         events.EditRow -= edit;
         Assert.Empty(grid.Sinks);
+        events.EditRow -= edit; // once more, with nothing left: changes nothing
         events.ButtonClick += click;
         Assert.Equal(2, grid.Lookups.Count);
         Assert.Single(grid.Sinks);
