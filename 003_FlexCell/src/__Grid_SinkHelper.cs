@@ -4,11 +4,11 @@ namespace FlexCell
     internal sealed class __Grid_SinkHelper : __Grid
     {
 
-public void RowColChange(int b, int c)
+public void RowColChange(int Row, int Col)
 {
     if(m_RowColChangeDelegate != null)
     { 
-        m_RowColChangeDelegate(b, c);
+        m_RowColChangeDelegate(Row, Col);
         return;
     }
 }
@@ -16,137 +16,138 @@ public void RowColChange(int b, int c)
 public __Grid_RowColChangeEventHandler m_RowColChangeDelegate;
 /// <summary>
 /// Each forwarder does nothing when its delegate is null, so an event with no handler is simply
-/// dropped; the mouse handlers receive b, c, d and e by ref.
+/// dropped; the mouse handlers receive Button, Shift, X and Y by ref.
 /// </summary>
-public void MouseUp(ref short b, ref short c, ref float d, ref float e)
+public void MouseUp(ref short Button, ref short Shift, ref float X, ref float Y)
 {
     if(m_MouseUpDelegate != null)
     { 
-        m_MouseUpDelegate(ref b, ref c, ref d, ref e);
+        m_MouseUpDelegate(ref Button, ref Shift, ref X, ref Y);
         return;
     }
 }
         
 public __Grid_MouseUpEventHandler m_MouseUpDelegate;
-public void MouseMove(ref short b, ref short c, ref float d, ref float e)
+public void MouseMove(ref short Button, ref short Shift, ref float X, ref float Y)
 {
     if(m_MouseMoveDelegate != null)
     { 
-        m_MouseMoveDelegate(ref b, ref c, ref d, ref e);
+        m_MouseMoveDelegate(ref Button, ref Shift, ref X, ref Y);
         return;
     }
 }
         
 public __Grid_MouseMoveEventHandler m_MouseMoveDelegate;
-public void MouseDown(ref short b, ref short c, ref float d, ref float e)
+public void MouseDown(ref short Button, ref short Shift, ref float X, ref float Y)
 {
     if(m_MouseDownDelegate != null)
     { 
-        m_MouseDownDelegate(ref b, ref c, ref d, ref e);
+        m_MouseDownDelegate(ref Button, ref Shift, ref X, ref Y);
         return;
     }
 }
         
 public __Grid_MouseDownEventHandler m_MouseDownDelegate;
-public void MaskError(int b, int c)
+public void MaskError(int Row, int Col)
 {
     if(m_MaskErrorDelegate != null)
     { 
-        m_MaskErrorDelegate(b, c);
+        m_MaskErrorDelegate(Row, Col);
         return;
     }
 }
         
 public __Grid_MaskErrorEventHandler m_MaskErrorDelegate;
 /// <summary>
-/// The handler may set c through the ref parameter, and the changed value is passed back to the
-/// grid after the call.
+/// The handler may set Cancel through the ref parameter, and the changed value is passed back to
+/// the grid after the call.
 /// </summary>
-public void LeaveRow(int b, ref bool c)
+public void LeaveRow(int Row, ref bool Cancel)
 {
     if(m_LeaveRowDelegate != null)
     { 
-        m_LeaveRowDelegate(b, ref c);
+        m_LeaveRowDelegate(Row, ref Cancel);
         return;
     }
 }
         
 public __Grid_LeaveRowEventHandler m_LeaveRowDelegate;
 /// <summary>
-/// d, e and f are ref, so a handler can rewrite them and the grid sees the new values once this
-/// method returns.
+/// NewRow, NewCol and Cancel are ref, so a handler can rewrite them and the grid sees the new
+/// values once this method returns.
 /// </summary>
-public void LeaveCell(int b, int c, ref int d, ref int e, ref bool f)
+public void LeaveCell(int Row, int Col, ref int NewRow, ref int NewCol, ref bool Cancel)
 {
     if(m_LeaveCellDelegate != null)
     { 
-        m_LeaveCellDelegate(b, c, ref d, ref e, ref f);
+        m_LeaveCellDelegate(Row, Col, ref NewRow, ref NewCol, ref Cancel);
         return;
     }
 }
         
 public __Grid_LeaveCellEventHandler m_LeaveCellDelegate;
-public void KeyUp(ref short b, ref short c)
+public void KeyUp(ref short KeyCode, ref short Shift)
 {
     if(m_KeyUpDelegate != null)
     { 
-        m_KeyUpDelegate(ref b, ref c);
+        m_KeyUpDelegate(ref KeyCode, ref Shift);
         return;
     }
 }
         
 public __Grid_KeyUpEventHandler m_KeyUpDelegate;
-public void KeyPress(ref short b)
+public void KeyPress(ref short KeyAscii)
 {
     if(m_KeyPressDelegate != null)
     { 
-        m_KeyPressDelegate(ref b);
+        m_KeyPressDelegate(ref KeyAscii);
         return;
     }
 }
         
 public __Grid_KeyPressEventHandler m_KeyPressDelegate;
 /// <summary>
-/// Only b is ref; changes a handler makes to c stay on this side and are not passed back.
+/// Only KeyCode is ref; changes a handler makes to Shift stay on this side and are not passed back.
 /// </summary>
-public void KeyDown(ref short b, short c)
+public void KeyDown(ref short KeyCode, short Shift)
 {
     if(m_KeyDownDelegate != null)
     { 
-        m_KeyDownDelegate(ref b, c);
+        m_KeyDownDelegate(ref KeyCode, Shift);
         return;
     }
 }
         
 public __Grid_KeyDownEventHandler m_KeyDownDelegate;
 /// <summary>
-/// A handler fills d by ref; if no handler is set, d and e go back to the grid as they came in.
+/// A handler fills Text by ref; if no handler is set, Text and Changed go back to the grid as they
+/// came in.
 /// </summary>
-public void GetCellText(int b, int c, ref string d, ref bool e)
+public void GetCellText(int Row, int Col, ref string Text, ref bool Changed)
 {
     if(m_GetCellTextDelegate != null)
     { 
-        m_GetCellTextDelegate(b, c, ref d, ref e);
+        m_GetCellTextDelegate(Row, Col, ref Text, ref Changed);
         return;
     }
 }
         
 public __Grid_GetCellTextEventHandler m_GetCellTextDelegate;
-public void EnterRow(int b)
+public void EnterRow(int Row)
 {
     if(m_EnterRowDelegate != null)
     { 
-        m_EnterRowDelegate(b);
+        m_EnterRowDelegate(Row);
         return;
     }
 }
         
 public __Grid_EnterRowEventHandler m_EnterRowDelegate;
-public void EditRow(int b)
+public void EditRow(int Row)
 {
     if(m_EditRowDelegate != null)
     { 
-        m_EditRowDelegate(b);
+        m_EditRowDelegate(Row);
         return;
     }
 }
@@ -162,11 +163,11 @@ public void DblClick()
 }
         
 public __Grid_DblClickEventHandler m_DblClickDelegate;
-public void ComboClick(short b)
+public void ComboClick(short Index)
 {
     if(m_ComboClickDelegate != null)
     { 
-        m_ComboClickDelegate(b);
+        m_ComboClickDelegate(Index);
         return;
     }
 }
@@ -182,21 +183,21 @@ public void Click()
 }
         
 public __Grid_ClickEventHandler m_ClickDelegate;
-public void CellChange(int b, int c)
+public void CellChange(int Row, int Col)
 {
     if(m_CellChangeDelegate != null)
     { 
-        m_CellChangeDelegate(b, c);
+        m_CellChangeDelegate(Row, Col);
         return;
     }
 }
         
 public __Grid_CellChangeEventHandler m_CellChangeDelegate;
-public void ButtonClick(int b, int c)
+public void ButtonClick(int Row, int Col)
 {
     if(m_ButtonClickDelegate != null)
     { 
-        m_ButtonClickDelegate(b, c);
+        m_ButtonClickDelegate(Row, Col);
         return;
     }
 }
