@@ -6,7 +6,7 @@ namespace FlexCell
     // The interface ids of the _X interfaces below are this library's own: each names the members
     // its coclass declares, and X is the coclass interface over it.
 
-    [Guid("DEAB5845-DF88-4321-BBF7-BBE380AC0EC3"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("DEAB5845-DF88-4321-BBF7-BBE380AC0EC3"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Grid
     {
         [DispId(0x60030084), MethodImpl(MethodImplOptions.InternalCall)]
@@ -77,7 +77,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("E8E24A5A-3EDA-4D2E-9C0C-CB8AB918ABEF"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("E8E24A5A-3EDA-4D2E-9C0C-CB8AB918ABEF"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Column
     {
         TypeConstants CellType { get; set; }
@@ -94,7 +94,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("BE6F6AB8-D0D7-4571-A814-F5A9E420C6CB"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("BE6F6AB8-D0D7-4571-A814-F5A9E420C6CB"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _ComboBox
     {
         [DispId(0x60030008), MethodImpl(MethodImplOptions.InternalCall)]
@@ -117,7 +117,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("5C457856-CF97-457F-9225-C3D742543E9C"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("5C457856-CF97-457F-9225-C3D742543E9C"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _HPageBreaks
     {
         [DispId(0x60030002), MethodImpl(MethodImplOptions.InternalCall)]
@@ -138,7 +138,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("01B86CD4-9E26-4E1D-9746-9D268FF70D30"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("01B86CD4-9E26-4E1D-9746-9D268FF70D30"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _VPageBreaks
     {
         [DispId(0x60030002), MethodImpl(MethodImplOptions.InternalCall)]
@@ -159,12 +159,12 @@ namespace FlexCell
     {
     }
 
-    [Guid("18E7D686-FA3A-4958-B4B1-0CBCADCD1A66"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("18E7D686-FA3A-4958-B4B1-0CBCADCD1A66"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface PageBreak
     {
     }
 
-    [Guid("924348ED-F0CE-4E56-8BB1-ED8744BA4CB4"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("924348ED-F0CE-4E56-8BB1-ED8744BA4CB4"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Image
     {
         [DispId(0x60030003), MethodImpl(MethodImplOptions.InternalCall)]
@@ -176,7 +176,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("B44097C5-2F4A-42A1-9415-4A827495C87E"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("B44097C5-2F4A-42A1-9415-4A827495C87E"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Images
     {
         [DispId(0x60030002), MethodImpl(MethodImplOptions.InternalCall)]
@@ -195,7 +195,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("0EDAFC9F-E080-4C19-8AD6-26A540EE1D78"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("0EDAFC9F-E080-4C19-8AD6-26A540EE1D78"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Range
     {
         [DispId(0x60030012), MethodImpl(MethodImplOptions.InternalCall)]
@@ -225,7 +225,7 @@ namespace FlexCell
     {
     }
 
-    [Guid("84EFDBA5-10DD-4B96-A87E-8E3CB38F8911"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("84EFDBA5-10DD-4B96-A87E-8E3CB38F8911"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Selection
     {
         [DispId(0x60030012), MethodImpl(MethodImplOptions.InternalCall)]

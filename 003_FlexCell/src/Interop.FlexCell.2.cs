@@ -16,10 +16,10 @@ namespace FlexCell
     }
 
     /// <summary>
-    /// ClassInterface((short) 0) is ClassInterfaceType.None, so no managed class interface is
-    /// generated and callers reach the object only through the interfaces it lists.
+    /// With ClassInterfaceType.None no managed class interface is generated, and callers reach
+    /// the object only through the interfaces it lists.
     /// </summary>
-    [ComImport, GuidAttribute("CCC651E3-A4E8-4A06-8BB1-38EBF29B1A9C"), ClassInterface((short) 0)]
+    [ComImport, GuidAttribute("CCC651E3-A4E8-4A06-8BB1-38EBF29B1A9C"), ClassInterface(ClassInterfaceType.None)]
     public class ComboBoxClass : _ComboBox, ComboBox
     {
         /// <summary>
@@ -74,7 +74,7 @@ namespace FlexCell
     /// control by its DispId, so a DispId must match the control's type library exactly. A changed
     /// number calls a different native member, or fails when invoked.
     /// </summary>
-    [Guid("7AD71893-A874-4E8D-BCF4-E8F390869C73"), ComSourceInterfaces("FlexCell.__Grid\0\0"), TypeLibType((short) 0x20), ComImport, ClassInterface((short) 0)]
+    [Guid("7AD71893-A874-4E8D-BCF4-E8F390869C73"), ComSourceInterfaces("FlexCell.__Grid\0\0"), TypeLibType(TypeLibTypeFlags.FControl), ComImport, ClassInterface(ClassInterfaceType.None)]
     public class GridClass : _Grid, Grid, __Grid_Event
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030084)]
@@ -155,7 +155,7 @@ namespace FlexCell
     /// Add takes a row, but Remove and Item take an index into the collection of breaks, and that
     /// index is not a row number. Count is a method here, not a property.
     /// </summary>
-    [ComImport, ClassInterface((short) 0), Guid("19E69A5B-833C-4E99-8C3A-874477585927")]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("19E69A5B-833C-4E99-8C3A-874477585927")]
     public class HPageBreaksClass : _HPageBreaks, HPageBreaks
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030002)]
@@ -179,14 +179,14 @@ namespace FlexCell
         cellRight = 0x2,
     }
 
-    [ComImport, GuidAttribute("4B538B7F-2003-4DA9-8481-EE259989628B"), ClassInterface((short) 0)]
+    [ComImport, GuidAttribute("4B538B7F-2003-4DA9-8481-EE259989628B"), ClassInterface(ClassInterfaceType.None)]
     public class ImageClass : _Image, Image
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030003)]
         public virtual extern void SaveAs([In, MarshalAs(UnmanagedType.BStr)] string Filename);
     }
 
-    [Guid("4CA42761-5CCC-46DF-8C8B-9C5C2959363B"), ComImport, ClassInterface((short) 0)]
+    [Guid("4CA42761-5CCC-46DF-8C8B-9C5C2959363B"), ComImport, ClassInterface(ClassInterfaceType.None)]
     public class ImagesClass : _Images, Images
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030002)]
@@ -302,7 +302,7 @@ namespace FlexCell
         cellRows = 0x1,
     }
 
-    [ComImport, ClassInterface((short) 0), Guid("52C2DBE0-E439-44DE-B4E3-290AA6C48B86")]
+    [ComImport, ClassInterface(ClassInterfaceType.None), Guid("52C2DBE0-E439-44DE-B4E3-290AA6C48B86")]
     public class RangeClass : _Range, Range
     {
         /// <summary>
@@ -347,7 +347,7 @@ namespace FlexCell
         cellBinarySearch = 0x1,
     }
 
-    [ClassInterface((short) 0), ComImport, GuidAttribute("E61CFD20-27FB-4D4B-9322-9C457D0D3301")]
+    [ClassInterface(ClassInterfaceType.None), ComImport, GuidAttribute("E61CFD20-27FB-4D4B-9322-9C457D0D3301")]
     public class SelectionClass : _Selection, Selection
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030012)]
@@ -398,7 +398,7 @@ namespace FlexCell
         cellHyperLink = 0x5,
     }
 
-    [Guid("D6AEE288-CEE0-4604-AC57-30895A971136"), ComImport, ClassInterface((short) 0)]
+    [Guid("D6AEE288-CEE0-4604-AC57-30895A971136"), ComImport, ClassInterface(ClassInterfaceType.None)]
     public class VPageBreaksClass : _VPageBreaks, VPageBreaks
     {
         [MethodImpl(MethodImplOptions.InternalCall), DispId(0x60030002)]
@@ -415,10 +415,10 @@ namespace FlexCell
     }
 
     /// <summary>
-    /// TypeLibType 0x10d0 marks a dual, dispatchable, nonextensible interface. Only the members
-    /// listed here are visible through this declaration.
+    /// A hidden, dual, dispatchable, nonextensible interface. Only the members listed here are
+    /// visible through this declaration.
     /// </summary>
-    [Guid("F8880465-0769-44B0-BBEA-2963506C7C84"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("F8880465-0769-44B0-BBEA-2963506C7C84"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Cell
     {
         [DispId(0x60030012), MethodImpl(MethodImplOptions.InternalCall)]
@@ -434,7 +434,7 @@ namespace FlexCell
         stdole.StdFont Font { get; }
     }
 
-    [Guid("4E44E623-551E-46CD-8634-D3CEE9CA7BEF"), TypeLibType((short) 0x10d0), ComImport]
+    [Guid("4E44E623-551E-46CD-8634-D3CEE9CA7BEF"), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable), ComImport]
     public interface _Chart
     {
         /// <summary>

@@ -5,7 +5,7 @@ namespace FlexCell
     /// <summary>
     /// The grid's source (event) interface; __Grid_SinkHelper implements it and the grid calls it.
     /// </summary>
-    [ComImport, Guid("06C63637-9DE9-4B17-99C4-6F6C4E998E08"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType((short) 0x1090)]
+    [ComImport, Guid("06C63637-9DE9-4B17-99C4-6F6C4E998E08"), InterfaceType(ComInterfaceType.InterfaceIsIDispatch), TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
     public interface __Grid
     {
         void RowColChange(int Row, int Col);
@@ -51,7 +51,7 @@ namespace FlexCell
     /// The grid's events as .NET events; a subscription is handed to __Grid_EventProvider, which
     /// advises a sink helper on the grid's __Grid connection point.
     /// </summary>
-    [ComEventInterface(typeof(__Grid), typeof(__Grid_EventProvider)), ComVisible(false), TypeLibType((short) 0x10)]
+    [ComEventInterface(typeof(__Grid), typeof(__Grid_EventProvider)), ComVisible(false), TypeLibType(TypeLibTypeFlags.FHidden)]
     public interface __Grid_Event
     {
         event __Grid_RowColChangeEventHandler RowColChange;
