@@ -17,7 +17,6 @@ namespace FlexCell
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.UCOMIConnectionPoint objTemp = null;
             // The sixteen bytes form the interface id of the event interface this provider serves.
             // They must match the id the COM grid publishes, or no connection point will be found.
             System.Guid IID___Grid_Event =
@@ -29,10 +28,8 @@ namespace FlexCell
                         142, 8
                     }
                 );
-            // Asks the grid for the connection point of that event interface. The result is only
-            // used through the cast on the next line.
-            m_ConnectionPointContainer.FindConnectionPoint(ref IID___Grid_Event, out objTemp);
-            m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)objTemp;
+            // Asks the grid for the connection point of that event interface.
+            m_ConnectionPointContainer.FindConnectionPoint(ref IID___Grid_Event, out m_ConnectionPoint);
             // A fresh list is made on every Init, so helpers from an earlier round of
             // subscriptions are never carried over.
             m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -53,7 +50,7 @@ namespace FlexCell
                 // A null connection point means either no subscription has been made yet or the
                 // last one was removed. In both cases the connection has to be looked up again
                 // before Advise.
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 // The helper is advised before it is added to the list. If Advise throws, the list
@@ -127,7 +124,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -185,7 +182,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -243,7 +240,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -300,7 +297,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -357,7 +354,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -414,7 +411,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -470,7 +467,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -527,7 +524,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -584,7 +581,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -641,7 +638,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -698,7 +695,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -755,7 +752,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -812,7 +809,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -869,7 +866,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -925,7 +922,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -982,7 +979,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);
@@ -1039,7 +1036,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint == null)
+                if (m_ConnectionPoint == null)
                     Init();
                 __Grid_SinkHelper helper = new __Grid_SinkHelper();
                 m_ConnectionPoint.Advise(helper, out int cookie);

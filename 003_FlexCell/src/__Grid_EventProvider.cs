@@ -33,7 +33,7 @@ namespace FlexCell
             System.Threading.Monitor.Enter(this);
             try
             {
-                if ((object)m_ConnectionPoint != null)
+                if (m_ConnectionPoint != null)
                 {
                     foreach (__Grid_SinkHelper helper in m_aEventSinkHelpers)
                         m_ConnectionPoint.Unadvise(helper.m_dwCookie);
