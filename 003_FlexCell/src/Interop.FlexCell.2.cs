@@ -257,11 +257,7 @@ namespace FlexCell
         cellPaper11x17 = 0x11,
         cellPaperNote = 0x12,
         cellPaperEnv9 = 0x13,
-        /// <summary>
-        /// Decimal and hex literals are mixed in this enum; 20 is 0x14, and 40 below is 0x28, so
-        /// the run has no gap.
-        /// </summary>
-        cellPaperEnv10 = 20,
+        cellPaperEnv10 = 0x14,
         cellPaperEnv11 = 0x15,
         cellPaperEnv12 = 0x16,
         cellPaperEnv14 = 0x17,
@@ -270,12 +266,12 @@ namespace FlexCell
         cellPaperESheet = 0x1a,
         cellPaperEnvDL = 0x1b,
         /// <summary>
-        /// C3, C4 and C5 are not in ascending order: C3 is 0x1d, C4 is 30 (0x1e) and C5 is 0x1c.
+        /// C3, C4 and C5 are not in ascending order: C3 is 0x1d, C4 is 0x1e and C5 is 0x1c.
         /// Keep each value as it is when reordering or adding members, because the number is what
         /// crosses to the control.
         /// </summary>
         cellPaperEnvC3 = 0x1d,
-        cellPaperEnvC4 = 30,
+        cellPaperEnvC4 = 0x1e,
         cellPaperEnvC5 = 0x1c,
         cellPaperEnvC6 = 0x1f,
         cellPaperEnvC65 = 0x20,
@@ -286,7 +282,7 @@ namespace FlexCell
         cellPaperEnvMonarch = 0x25,
         cellPaperEnvPersonal = 0x26,
         cellPaperFanfoldUS = 0x27,
-        cellPaperFanfoldStdGerman = 40,
+        cellPaperFanfoldStdGerman = 0x28,
         cellPaperFanfoldLglGerman = 0x29,
         /// <summary>
         /// Values up to 0x29 match the Win32 DMPAPER_* paper codes, so they can be passed to the
