@@ -80,16 +80,16 @@ Public Class frmDemo3
             .Column(11).Width = 70
 
             'Set column type so what kind of data can be inputed into the column.
-            .Column(3).CellType = 1       'Display this column with combo boxes.
+            .Column(3).CellType = FlexCell.TypeConstants.cellComboBox       'Display this column with combo boxes.
             ' Matches the nine-character part numbers.
             .Column(3).MaxLength = 9  'Set maximum length of input value.
             'Set Searchmethod to SearchFromList so values should be from the combobox list in the 3rd column.
-            .Column(3).SearchMethod = 1
+            .Column(3).SearchMethod = FlexCell.SearchConstants.cellBinarySearch
             'Set the mask so what kind of data can be inputed into the column.
-            .Column(7).Mask = 5    'Only numeric values can be input into this column.
-            .Column(9).Mask = 5    'Only numeric values can be input into this column.
+            .Column(7).Mask = FlexCell.MaskConstants.cellValue    'Only numeric values can be input into this column.
+            .Column(9).Mask = FlexCell.MaskConstants.cellValue    'Only numeric values can be input into this column.
             .Column(9).DecimalLength = 2  'Set max number of the decimal digits as 2.
-            .Column(11).CellType = 2      'Display this column with check boxes.
+            .Column(11).CellType = FlexCell.TypeConstants.cellCheckBox      'Display this column with check boxes.
 
             'Merge cells so the above cells could be seen as a single cell.
             .Range(1, 1, 1, 11).Merge()
@@ -99,11 +99,11 @@ Public Class frmDemo3
             .Range(2, 10, 2, 11).Merge()
 
             'Set the HAlignment as center.
-            .Range(1, 1, 2, 11).Alignment = 10
-            .Range(3, 1, 32, 1).Alignment = 10
-            .Range(3, 5, 32, 5).Alignment = 10
+            .Range(1, 1, 2, 11).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
+            .Range(3, 1, 32, 1).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
+            .Range(3, 5, 32, 5).Alignment = FlexCell.AlignmentConstants.cellCenterCenter
             'Set the HAlignment as right.
-            .Range(3, 6, 32, 9).Alignment = 14
+            .Range(3, 6, 32, 9).Alignment = FlexCell.AlignmentConstants.cellRightCenter
 
             'Lock cell so the cell could not be changed.
             .Range(1, 1, 2, 11).Locked = True
@@ -170,7 +170,7 @@ Public Class frmDemo3
                 ' An empty part number is accepted; this check only works while every part name is
                 ' non-empty.
                 If .Cell(e.row, 3).Text <> "" And .Cell(e.row, 4).Text = "" Then
-                    MsgBox("The part no. you input does not exist, please input again.", 48)
+                    MsgBox("The part no. you input does not exist, please input again.", MsgBoxStyle.Exclamation)
                     ' Cancelling keeps the focus in the part number cell until a known number or
                     ' nothing is entered.
                     e.cancel = True
@@ -182,7 +182,7 @@ Public Class frmDemo3
     Private Sub AxGrid1_MaskError(ByVal sender As Object, ByVal e As AxFlexCell.__Grid_MaskErrorEvent) Handles AxGrid1.MaskError
         ' Only the masked quantity and unit price columns raise this warning.
         If e.col = 7 Or e.col = 9 Then
-            MsgBox("Only numerical character can be input into this column.", 48)
+            MsgBox("Only numerical character can be input into this column.", MsgBoxStyle.Exclamation)
         End If
     End Sub
 End Class
