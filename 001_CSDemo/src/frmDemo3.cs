@@ -273,7 +273,7 @@ namespace CSDemo
 			axGrid1.Range(3, 1, 32, 1).Locked = true;
 			axGrid1.Range(3, 4, 32, 5).Locked = true;
 
-			axGrid1.Range(2, 1, 2, 11).BackColor = Convert.ToUInt32(0xE0E0E0);
+			axGrid1.Range(2, 1, 2, 11).BackColor = 0xE0E0E0;
 			axGrid1.Cell(1, 1).Font.Size = 12;
 			
 			// Fill the drop-down list box
